@@ -255,7 +255,7 @@ Public Class frmMaster
         If Not ManualConnectBoxOpen Then
             Dim ThisSelector As New frmManualConnect
 
-            ' As with SettingsBoxOpen, this flag is never cleared in this class.
+            ' frmManualConnect clears this flag when it closes.
             ManualConnectBoxOpen = True
             ThisSelector.MdiParent = Me
             ThisSelector.Show()
@@ -299,7 +299,7 @@ Public Class frmMaster
             PCMSerial = GetPCMSerialNumber()
             ' Only the second line of the INFO reply is shown, followed by the serial number and
             ' ID string.
-            Response = ThisResponse(1) & "Serial Number: " & PCMSerial & vbCrLf & "ID String: " & PCMIDString
+            Response = ThisResponse(1) & vbCrLf & "Serial Number: " & PCMSerial & vbCrLf & "ID String: " & PCMIDString
 
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbCrLf & "Error sending the info command", "PCM Information", MessageBoxButtons.OK, MessageBoxIcon.Error)
