@@ -216,6 +216,7 @@ Partial Class frmMaster
         Me.Controls.Add(Me.ToolStrip1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.IsMdiContainer = True
+        Me.KeyPreview = True
         Me.Name = "frmMaster"
         Me.Text = "Pump Condition Monitor"
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized

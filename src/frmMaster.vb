@@ -197,8 +197,7 @@ Public Class frmMaster
         If SettingsBoxOpen Then
             MsgBox("A PCM Configuraton Window is already open", MsgBoxStyle.Exclamation, "Already open")
         Else
-            ' Nothing in this class sets this flag back to False, so once set, this menu item
-            ' always shows the "already open" message.
+            ' PCMConfig clears this flag when it closes.
             SettingsBoxOpen = True
             Dim frmSettings As New PCMConfig
             frmSettings.MdiParent = Me
