@@ -143,9 +143,9 @@ Public Class frmMaster
                     EngineerMode()
                 End If
             End If
+            e.Handled = True
         End If
 
-        e.Handled = True
         Me.KeyPreview = True
     End Sub
 

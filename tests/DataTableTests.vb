@@ -28,6 +28,10 @@ Public Class DataTableTests
         Opened.Data.FileName = Imported.Data.FileName
         Assert.Equal(Rows(Imported), Rows(Show(Opened)))
         Assert.Equal("Pump Name", Opened.Data.Table.Columns(0).ColumnName)
+
+        Opened.DataGridView1.Focus()
+        PressKey("Down")    ' the main window sees each key first, for Home
+        Assert.Equal(1, Opened.DataGridView1.CurrentCell.RowIndex)
     End Sub
 
     <Fact>

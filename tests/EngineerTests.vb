@@ -1,17 +1,11 @@
 Public Class EngineerTests
     Inherits ProgramTest
 
-    ' Presses Home in the main window, as a user does (xdotool), and answers the engineer's password.
+    ' Presses Home in the main window and answers the engineer's password.
     ' The tests press it before they connect: under Xvfb with no window manager, the key did not reach
     ' the window after Auto Connect's splash had closed.
     Private Function PressHome(Password As String) As List(Of String)
-        Return Run(Sub()
-                       Process.Start("xdotool", "windowfocus --sync " & Main.Handle.ToString() & " key Home").WaitForExit()
-                       For Wait As Integer = 1 To 50
-                           Application.DoEvents()
-                           Threading.Thread.Sleep(10)
-                       Next
-                   End Sub, Password & "|OK", "OK")
+        Return Run(Sub() PressKey("Home"), Password & "|OK", "OK")
     End Function
 
     <Fact>

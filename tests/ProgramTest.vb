@@ -70,6 +70,15 @@ Public MustInherit Class ProgramTest
         Return Seen
     End Function
 
+    ' Presses a key in the main window, as a user does (xdotool); the window's focused control gets it.
+    Protected Sub PressKey(Key As String)
+        Process.Start("xdotool", "windowfocus --sync " & Main.Handle.ToString() & " key " & Key).WaitForExit()
+        For Wait As Integer = 1 To 50
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Next
+    End Sub
+
     Private Iterator Function Descendants(Parent As Control) As IEnumerable(Of Control)
         For Each Child As Control In Parent.Controls
             Yield Child
