@@ -40,7 +40,7 @@ Public Class frmMaster
             ComPortHandle.ReadTimeout = DefaultComPortTimeOut
             ComPortHandle.Open()
         Catch ex As Exception
-            Console.WriteLine("Connection Error: " & ex.Message, "PCM", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Connection Error: " & ex.Message, "PCM", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 
@@ -265,6 +265,7 @@ Public Class frmMaster
         ' Disconnect from PCM
         ComPortHandle.Close()
         Connected = False
+        PCMPassword = ""
         UpdateConnectionStatus()
     End Sub
 
@@ -343,7 +344,7 @@ Public Class frmMaster
     ''' <summary>
     ''' Returns the password on success and "" on cancel, lost connection, rejection or error.
     ''' Callers treat "" as failure. After one success the cached password is returned and UNLOCK is
-    ''' not sent again.
+    ''' not sent again until Disconnect.
     ''' </summary>
     Public Function UnlockPCM() As String
         ' Get the password from the PCM, or ask the user if we don't have it.
@@ -368,6 +369,8 @@ Public Class frmMaster
                 Try
                     ' Check that we are still connected, else unlock is not possible
                     If WaitForPrompt() Then
+                        Connected = False
+                        UpdateConnectionStatus()
                         frmPassword.Close()
                         Exit Function
                     End If
@@ -486,6 +489,7 @@ Public Class frmMaster
             ComPortHandle.ReadTimeout = DefaultComPortTimeOut
 
         Catch ex As Exception
+            ComPortHandle.ReadTimeout = DefaultComPortTimeOut
             MessageBox.Show(ex.Message & vbCrLf & "Error sending the factory reset command", "Factory Reset", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Cursor = Cursors.Default
             Exit Sub
