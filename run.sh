@@ -6,8 +6,11 @@ set -euo pipefail
 cd "$(dirname "$0")"
 gcc -shared -fPIC -o stubs/serial_shim.so stubs/serial_shim.c -ldl
 export LD_PRELOAD="$PWD/stubs/serial_shim.so"
+# Mono opens and closes one display connection before the one that it keeps; without -noreset, Xvfb
+# resets when that first one closes and may drop the next.
+XVFB=(xvfb-run -a -s "-screen 0 1280x1024x24 -noreset")
 if [ "${1:-}" = test ]; then
-    exec xvfb-run -a dotnet test tests
+    exec "${XVFB[@]}" dotnet test tests
 fi
 dotnet build src
 python3 stubs/pcm_device.py &
@@ -15,5 +18,5 @@ trap 'kill $!' EXIT
 if [ -n "${DISPLAY:-}" ]; then
     mono src/bin/Debug/net48/PumpConditionMonitor.exe
 else
-    xvfb-run -a mono src/bin/Debug/net48/PumpConditionMonitor.exe
+    "${XVFB[@]}" mono src/bin/Debug/net48/PumpConditionMonitor.exe
 fi
