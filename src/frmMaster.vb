@@ -185,7 +185,7 @@ Public Class frmMaster
 
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuitemPCMConfig.Click
+    Private Sub menuitemPCMConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuitemPCMConfig.Click
         ' Configure the PCM
         ' Check if we have a connection
         If Not Connected Then
