@@ -2,10 +2,8 @@ Public NotInheritable Class AboutBox1
 
     Private Sub AboutBox1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
-        Dim ApplicationTitle As String
-        ApplicationTitle = frmMaster.AppString
         ' Must come before the labels, because LabelProductName copies Me.Text.
-        Me.Text = ApplicationTitle
+        Me.Text = frmMaster.AppString
         ' Initialize all of the text displayed on the About Box.
         Me.LabelProductName.Text = Me.Text
         ' AppVersion is divided by 10 and shown with one decimal in the current culture, so 23

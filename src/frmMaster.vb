@@ -50,7 +50,6 @@ Public Class frmMaster
     Public Function WaitForPrompt() As Boolean
         ' Returns True when no "#" arrives within ReadTimeout. In that case the port is closed.
         ' False means the unit answered.
-        Dim Incoming As String = ""
         Dim TimeOut As Boolean = False
 
         ' A bare carriage return is sent to wake the prompt. NewLine is then switched to "#" so
@@ -60,7 +59,7 @@ Public Class frmMaster
 
         ComPortHandle.NewLine = "#"
         Try
-            Incoming = ComPortHandle.ReadLine()
+            ComPortHandle.ReadLine()
         Catch ex As TimeoutException
             TimeOut = True
         End Try
@@ -125,19 +124,16 @@ Public Class frmMaster
     Private Sub frmMaster_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyValue = Keys.Home Then
             ' Prompt for password
-            Dim TheResult As DialogResult
             Dim frmPassword As New PasswordForm
             frmPassword.StartPosition = FormStartPosition.Manual
             frmPassword.Location = Cursor.Position
             frmPassword.PasswordLabel.Text = "Engineer's Password:"
             frmPassword.ShowDialog()
-            TheResult = frmPassword.DialogResult
 
-            If TheResult = Windows.Forms.DialogResult.OK Then
-                Dim ThePassword As String = frmPassword.Password.Text
+            If frmPassword.DialogResult = Windows.Forms.DialogResult.OK Then
                 ' The comparison is exact and case-sensitive. Only a match enables the three
                 ' engineer menu items.
-                If ThePassword = EngPass Then
+                If frmPassword.Password.Text = EngPass Then
                     ' Enter Engineer Mode..
                     EngMode = True
                     EngineerMode()
@@ -321,7 +317,6 @@ Public Class frmMaster
     Private Sub mnuitemOpenTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuitemOpenTable.Click
         ' Let the user pick a file to open..
         Dim OpenFileDialog1 As New OpenFileDialog()
-        Dim ChosenFile As String
 
         OpenFileDialog1.Filter = FileIO.FileFilterText
         OpenFileDialog1.FilterIndex = 1
@@ -331,13 +326,11 @@ Public Class frmMaster
             Exit Sub
         End If
 
-        ChosenFile = OpenFileDialog1.FileName
-
         ' If we get here, we have a file to open..
         Dim frmDtTable As New frmDataTable
 
         frmDtTable.MdiParent = Me
-        frmDtTable.Data.FileName = ChosenFile
+        frmDtTable.Data.FileName = OpenFileDialog1.FileName
         frmDtTable.Show()
     End Sub
 
@@ -354,15 +347,13 @@ Public Class frmMaster
             UnlockPCM = PCMPassword
         Else
             Dim ThePassword As String
-            Dim TheResult As DialogResult
             Dim frmPassword As New PasswordForm
             frmPassword.StartPosition = FormStartPosition.Manual
             frmPassword.Location = Cursor.Position
 
             frmPassword.ShowDialog()
-            TheResult = frmPassword.DialogResult
 
-            If TheResult = Windows.Forms.DialogResult.OK Then
+            If frmPassword.DialogResult = Windows.Forms.DialogResult.OK Then
                 ThePassword = frmPassword.Password.Text
 
                 ' try to unlock
@@ -484,7 +475,7 @@ Public Class frmMaster
             System.Threading.Thread.Sleep(100)
             ' The reply text is only waited for, not checked. Any reply ending in "#" is reported
             ' as a successful reset.
-            Dim Incoming As String = ComPortHandle.ReadTo("#")
+            ComPortHandle.ReadTo("#")
             ' Restore Com Port Timeout..
             ComPortHandle.ReadTimeout = DefaultComPortTimeOut
 
@@ -587,7 +578,6 @@ Finished:
         MessageBox.Show("If there are errors during the import, try removing all preceeding text up to the Pump Name line.", "Import Tip", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Dim OpenFileDialog1 As New OpenFileDialog()
-        Dim ChosenFile As String
 
         OpenFileDialog1.Filter = FileIO.TxtFilterText
         OpenFileDialog1.FilterIndex = 1
@@ -597,13 +587,11 @@ Finished:
             Exit Sub
         End If
 
-        ChosenFile = OpenFileDialog1.FileName
-
         ' If we get here, we have a file to open..
         Dim frmDtTable As New frmDataTable
 
         frmDtTable.MdiParent = Me
-        frmDtTable.ImportFromCSV = ChosenFile
+        frmDtTable.ImportFromCSV = OpenFileDialog1.FileName
         frmDtTable.Show()
 
 
