@@ -3,7 +3,7 @@ Public Class DataTableTests
 
     Private ReadOnly Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
 
-    ' Shows a data table window as the File menu's jobs do.
+    ' Shows a data table window as the Data Tables menu does.
     Private Function Show(Table As frmDataTable) As frmDataTable
         Table.MdiParent = Main
         Table.Show()

@@ -47,7 +47,7 @@ Public MustInherit Class ProgramTest
         Return Run(Sub() Item.PerformClick(), Replies)
     End Function
 
-    Protected Function Run(Job As Action, ParamArray Replies() As String) As List(Of String)
+    Protected Function Run(Work As Action, ParamArray Replies() As String) As List(Of String)
         Dim Seen As New List(Of String)
         Dim Answers As New Queue(Of String)(Replies)
         Dim Ticker As New Timer With {.Interval = 100}
@@ -64,7 +64,7 @@ Public MustInherit Class ProgramTest
                 Descendants(Dialog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Reply.Last()).PerformClick()
             End Sub
         Ticker.Start()
-        Job()
+        Work()
         Application.DoEvents()
         Ticker.Dispose()
         Return Seen
